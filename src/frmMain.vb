@@ -1,0 +1,137 @@
+Imports System.Windows.Forms
+Imports System.IO
+Imports System.Threading
+
+Public Class frmMain
+
+    Private Sub btnLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoad.Click
+        Dim Thr As New Thread(AddressOf LoadFile)
+        Thr.IsBackground = True
+        Dim OFD As New OpenFileDialog
+        OFD.Filter = "*.txt|*.txt"
+        OFD.ShowDialog()
+        ' A cancelled dialog leaves FileName empty, so the thread is never started and the buttons
+        ' stay enabled.
+        If OFD.FileName = "" Then
+            Exit Sub
+        End If
+        DEnableContorls()
+        btnLoad.Text = "加载中..."
+        Thr.Start(OFD.FileName)
+    End Sub
+
+    Private Sub LoadFile(ByVal Filename As String)
+        Dim SR As System.IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(Filename)
+        Dim LineTxt As String = String.Empty
+        While Not SR.EndOfStream()
+            LineTxt = SR.ReadLine
+            ' Only zero-length lines are skipped; a line of spaces is kept.
+            If Not LineTxt = "" Then
+                lstBefore.Items.Add(LineTxt)
+            End If
+        End While
+        SR.Close()
+        DEnableContorls()
+        btnLoad.Text = "加载"
+        lblLines1.Text = "行数：" & lstBefore.Items.Count
+    End Sub
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' LoadFile, Process and Save run on background threads and set control properties
+        ' directly, so the cross-thread check is switched off for the whole form.
+        Control.CheckForIllegalCrossThreadCalls = False
+    End Sub
+
+    Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
+        lstBefore.Items.Clear()
+        lstAfter.Items.Clear()
+        lblLines1.Text = "行数：0"
+        lblLines2.Text = "行数：0"
+    End Sub
+
+    Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcess.Click
+        Dim Thr As New Thread(AddressOf Process)
+        Thr.IsBackground = True
+        Thr.Start()
+        btnProcess.Text = "处理中"
+        DEnableContorls()
+    End Sub
+
+    Private Sub Process()
+        ' One step per input line, so the bar is full after the last line; with no lines the loop
+        ' never runs.
+        prog.Maximum = lstBefore.Items.Count
+        prog.Value = 0
+        Dim NeedCopy As Boolean = False
+        For BeforeCount As Integer = 0 To lstBefore.Items.Count - 1
+            NeedCopy = False
+            For AfterCount As Integer = 0 To lstAfter.Items.Count - 1
+                If lstAfter.Items(AfterCount) = lstBefore.Items(BeforeCount) Then
+                    ' NeedCopy is True when the line is already in lstAfter, so only the first
+                    ' copy of each line is kept.
+                    NeedCopy = True
+                    Exit For
+                End If
+            Next
+            If NeedCopy = False Then
+                ' lstAfter is Sorted, so lines end up in sort order rather than file order, and
+                ' Save writes them that way.
+                lstAfter.Items.Add(lstBefore.Items(BeforeCount))
+                NeedCopy = False
+            End If
+            prog.Value += 1
+            lblLines2.Text = "行数：" & lstAfter.Items.Count
+        Next
+        btnProcess.Text = "处理"
+        DEnableContorls()
+    End Sub
+
+    Private Sub lblLines2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblLines2.DoubleClick
+        lstAfter.Items.Clear()
+    End Sub
+
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        Dim Thr As New Thread(AddressOf Save)
+        Thr.IsBackground = True
+        Dim SFD As New SaveFileDialog
+        SFD.Filter = "*.txt|*.txt"
+        SFD.ShowDialog()
+        If SFD.FileName = "" Then
+            Exit Sub
+        End If
+        Thr.Start(SFD.FileName)
+    End Sub
+
+    Private Sub Save(ByVal Filename As String)
+        DEnableContorls()
+        btnSave.Text = "保存中..."
+        ' False overwrites any existing file instead of appending.
+        Dim SW As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Filename, False)
+        For i As Integer = 0 To lstAfter.Items.Count - 1
+            SW.WriteLine(lstAfter.Items(i))
+        Next
+        SW.Flush()
+        SW.Close()
+        DEnableContorls()
+        btnSave.Text = "保存"
+    End Sub
+
+    ''' <summary>
+    ''' Each call flips the four buttons, so calls must come in pairs: one when work starts and one
+    ''' when it ends.
+    ''' </summary>
+    Private Sub DEnableContorls()
+        btnClear.Enabled = Not btnClear.Enabled
+        btnLoad.Enabled = Not btnLoad.Enabled
+        btnProcess.Enabled = Not btnProcess.Enabled
+        btnSave.Enabled = Not btnSave.Enabled
+    End Sub
+
+    Private Sub btnAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAbout.Click
+        Dim SS As New SplashScreen
+        SS.BackColor = Color.White
+        SS.TransparencyKey = Nothing
+        SS.btnOK.Visible = True
+        SS.ShowDialog()
+    End Sub
+End Class
