@@ -21,25 +21,31 @@ Public Class frmMain
     End Sub
 
     Private Sub LoadFile(ByVal Filename As String)
-        Dim SR As System.IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(Filename)
-        Dim LineTxt As String = String.Empty
-        While Not SR.EndOfStream()
-            LineTxt = SR.ReadLine
-            ' Only zero-length lines are skipped; a line of spaces is kept.
-            If Not LineTxt = "" Then
-                lstBefore.Items.Add(LineTxt)
-            End If
-        End While
-        SR.Close()
-        DEnableContorls()
-        btnLoad.Text = "加载"
-        lblLines1.Text = "行数：" & lstBefore.Items.Count
+        Try
+            Using SR As System.IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(Filename)
+                Dim LineTxt As String = String.Empty
+                While Not SR.EndOfStream()
+                    LineTxt = SR.ReadLine
+                    ' Only zero-length lines are skipped; a line of spaces is kept.
+                    If Not LineTxt = "" Then
+                        Me.Invoke(Sub() lstBefore.Items.Add(LineTxt))
+                    End If
+                End While
+            End Using
+        Catch ex As Exception
+            Me.Invoke(Sub() MsgBox(ex.Message))
+        End Try
+        Me.Invoke(Sub()
+                      DEnableContorls()
+                      btnLoad.Text = "加载"
+                      lblLines1.Text = "行数：" & lstBefore.Items.Count
+                  End Sub)
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' LoadFile, Process and Save run on background threads and set control properties
-        ' directly, so the cross-thread check is switched off for the whole form.
-        Control.CheckForIllegalCrossThreadCalls = False
+        ' LoadFile, Process and Save run on background threads and change controls only through
+        ' Invoke, so the cross-thread check is switched on for the whole form.
+        Control.CheckForIllegalCrossThreadCalls = True
     End Sub
 
     Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
@@ -52,16 +58,18 @@ Public Class frmMain
     Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcess.Click
         Dim Thr As New Thread(AddressOf Process)
         Thr.IsBackground = True
-        Thr.Start()
         btnProcess.Text = "处理中"
         DEnableContorls()
+        Thr.Start()
     End Sub
 
     Private Sub Process()
         ' One step per input line, so the bar is full after the last line; with no lines the loop
         ' never runs.
-        prog.Maximum = lstBefore.Items.Count
-        prog.Value = 0
+        Me.Invoke(Sub()
+                      prog.Maximum = lstBefore.Items.Count
+                      prog.Value = 0
+                  End Sub)
         Dim NeedCopy As Boolean = False
         For BeforeCount As Integer = 0 To lstBefore.Items.Count - 1
             NeedCopy = False
@@ -76,18 +84,23 @@ Public Class frmMain
             If NeedCopy = False Then
                 ' lstAfter is Sorted, so lines end up in sort order rather than file order, and
                 ' Save writes them that way.
-                lstAfter.Items.Add(lstBefore.Items(BeforeCount))
+                Me.Invoke(Sub() lstAfter.Items.Add(lstBefore.Items(BeforeCount)))
                 NeedCopy = False
             End If
-            prog.Value += 1
-            lblLines2.Text = "行数：" & lstAfter.Items.Count
+            Me.Invoke(Sub()
+                          prog.Value += 1
+                          lblLines2.Text = "行数：" & lstAfter.Items.Count
+                      End Sub)
         Next
-        btnProcess.Text = "处理"
-        DEnableContorls()
+        Me.Invoke(Sub()
+                      btnProcess.Text = "处理"
+                      DEnableContorls()
+                  End Sub)
     End Sub
 
     Private Sub lblLines2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblLines2.DoubleClick
-        lstAfter.Items.Clear()
+        ' While the buttons are off a worker is using lstAfter, so the double-click leaves it alone.
+        If btnClear.Enabled Then lstAfter.Items.Clear()
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
@@ -103,17 +116,25 @@ Public Class frmMain
     End Sub
 
     Private Sub Save(ByVal Filename As String)
-        DEnableContorls()
-        btnSave.Text = "保存中..."
-        ' False overwrites any existing file instead of appending.
-        Dim SW As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Filename, False)
-        For i As Integer = 0 To lstAfter.Items.Count - 1
-            SW.WriteLine(lstAfter.Items(i))
-        Next
-        SW.Flush()
-        SW.Close()
-        DEnableContorls()
-        btnSave.Text = "保存"
+        Me.Invoke(Sub()
+                      DEnableContorls()
+                      btnSave.Text = "保存中..."
+                  End Sub)
+        Try
+            ' False overwrites any existing file instead of appending.
+            Using SW As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Filename, False)
+                For i As Integer = 0 To lstAfter.Items.Count - 1
+                    SW.WriteLine(lstAfter.Items(i))
+                Next
+                SW.Flush()
+            End Using
+        Catch ex As Exception
+            Me.Invoke(Sub() MsgBox(ex.Message))
+        End Try
+        Me.Invoke(Sub()
+                      DEnableContorls()
+                      btnSave.Text = "保存"
+                  End Sub)
     End Sub
 
     ''' <summary>

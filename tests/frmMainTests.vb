@@ -37,6 +37,27 @@ Public Class frmMainTests
         End While
     End Sub
 
+    Private Function ButtonsEnabled() As Boolean
+        Return Main.btnLoad.Enabled AndAlso Main.btnProcess.Enabled AndAlso Main.btnSave.Enabled AndAlso Main.btnClear.Enabled
+    End Function
+
+    ''' <summary>Runs a step that should tell of a failure, closes the message box it shows and gives
+    ''' whether one came.</summary>
+    Private Function ShowsMessage(ByVal Action As Action) As Boolean
+        Dim Shown As Boolean
+        Dim Tick As New Timer With {.Interval = 200}
+        AddHandler Tick.Tick, Sub()
+                                  For Each Box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(F) F IsNot Main).ToArray()
+                                      Shown = True
+                                      Box.Close()
+                                  Next
+                              End Sub
+        Tick.Start()
+        Action()
+        Tick.Dispose()
+        Return Shown
+    End Function
+
     Private Shared Function Items(ByVal List As ListBox) As String()
         Return List.Items.Cast(Of String)().ToArray()
     End Function
@@ -67,6 +88,14 @@ Public Class frmMainTests
     End Sub
 
     <Fact>
+    Public Sub LoadOfMissingFileTellsAndEnablesButtonsAgain()
+        Run(Main, "DEnableContorls")
+        Assert.True(ShowsMessage(Sub() Run(Main, "LoadFile", Path.Combine(Folder, "missing.txt"))))
+        Assert.True(ButtonsEnabled())
+        Assert.Equal("行数：0", Main.lblLines1.Text)
+    End Sub
+
+    <Fact>
     Public Sub ProcessKeepsEachLineOnceSortedAndEnablesButtonsAgain()
         LoadLines("c", "a", "c", "b", "a")
         ClickProcess()
@@ -74,7 +103,7 @@ Public Class frmMainTests
         Assert.Equal("行数：3", Main.lblLines2.Text)
         Assert.Equal(5, Main.prog.Value)
         Assert.Equal(5, Main.prog.Maximum)
-        Assert.True(Main.btnLoad.Enabled AndAlso Main.btnProcess.Enabled AndAlso Main.btnSave.Enabled AndAlso Main.btnClear.Enabled)
+        Assert.True(ButtonsEnabled())
     End Sub
 
     <Fact>
@@ -97,6 +126,15 @@ Public Class frmMainTests
     End Sub
 
     <Fact>
+    Public Sub SaveToFullDiskTellsAndEnablesButtonsAgain()
+        LoadLines("a")
+        ClickProcess()
+        Assert.True(ShowsMessage(Sub() Run(Main, "Save", "/dev/full")))
+        Assert.True(ButtonsEnabled())
+        Assert.Equal("保存", Main.btnSave.Text)
+    End Sub
+
+    <Fact>
     Public Sub ClearEmptiesBothLists()
         LoadLines("a", "b")
         ClickProcess()
@@ -114,6 +152,20 @@ Public Class frmMainTests
         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main.lblLines2, {EventArgs.Empty})
         Assert.Empty(Main.lstAfter.Items)
         Assert.Equal({"a", "b"}, Items(Main.lstBefore))
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickWhileProcessingLeavesRightListToTheWorker()
+        LoadLines(Enumerable.Range(1, 30).Select(Function(i) "line" & i).ToArray())
+        ' The count changes on the form's thread while Process runs, where a user's double-click comes.
+        AddHandler Main.lblLines2.TextChanged, Sub()
+                                                   If Main.lblLines2.Text = "行数：10" Then
+                                                       GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main.lblLines2, {EventArgs.Empty})
+                                                   End If
+                                               End Sub
+        ClickProcess()
+        Assert.Equal(30, Main.lstAfter.Items.Count)
+        Assert.Equal("行数：30", Main.lblLines2.Text)
     End Sub
 
     <Fact>
