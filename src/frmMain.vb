@@ -15,7 +15,7 @@ Public Class frmMain
         If OFD.FileName = "" Then
             Exit Sub
         End If
-        DEnableContorls()
+        DEnableControls()
         btnLoad.Text = "加载中..."
         Thr.Start(OFD.FileName)
     End Sub
@@ -36,7 +36,7 @@ Public Class frmMain
             Me.Invoke(Sub() MsgBox(ex.Message))
         End Try
         Me.Invoke(Sub()
-                      DEnableContorls()
+                      DEnableControls()
                       btnLoad.Text = "加载"
                       lblLines1.Text = "行数：" & lstBefore.Items.Count
                   End Sub)
@@ -59,7 +59,7 @@ Public Class frmMain
         Dim Thr As New Thread(AddressOf Process)
         Thr.IsBackground = True
         btnProcess.Text = "处理中"
-        DEnableContorls()
+        DEnableControls()
         Thr.Start()
     End Sub
 
@@ -94,7 +94,7 @@ Public Class frmMain
         Next
         Me.Invoke(Sub()
                       btnProcess.Text = "处理"
-                      DEnableContorls()
+                      DEnableControls()
                   End Sub)
     End Sub
 
@@ -117,7 +117,7 @@ Public Class frmMain
 
     Private Sub Save(ByVal Filename As String)
         Me.Invoke(Sub()
-                      DEnableContorls()
+                      DEnableControls()
                       btnSave.Text = "保存中..."
                   End Sub)
         Try
@@ -132,7 +132,7 @@ Public Class frmMain
             Me.Invoke(Sub() MsgBox(ex.Message))
         End Try
         Me.Invoke(Sub()
-                      DEnableContorls()
+                      DEnableControls()
                       btnSave.Text = "保存"
                   End Sub)
     End Sub
@@ -141,7 +141,7 @@ Public Class frmMain
     ''' Each call flips the four buttons, so calls must come in pairs: one when work starts and one
     ''' when it ends.
     ''' </summary>
-    Private Sub DEnableContorls()
+    Private Sub DEnableControls()
         btnClear.Enabled = Not btnClear.Enabled
         btnLoad.Enabled = Not btnLoad.Enabled
         btnProcess.Enabled = Not btnProcess.Enabled

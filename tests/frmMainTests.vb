@@ -25,7 +25,7 @@ Public Class frmMainTests
     Private Sub LoadLines(ByVal ParamArray Lines() As String)
         Dim Filename As String = Path.Combine(Folder, Path.GetRandomFileName() & ".txt")
         File.WriteAllLines(Filename, Lines)
-        Run(Main, "DEnableContorls")
+        Run(Main, "DEnableControls")
         Run(Main, "LoadFile", Filename)
     End Sub
 
@@ -89,7 +89,7 @@ Public Class frmMainTests
 
     <Fact>
     Public Sub LoadOfMissingFileTellsAndEnablesButtonsAgain()
-        Run(Main, "DEnableContorls")
+        Run(Main, "DEnableControls")
         Assert.True(ShowsMessage(Sub() Run(Main, "LoadFile", Path.Combine(Folder, "missing.txt"))))
         Assert.True(ButtonsEnabled())
         Assert.Equal("行数：0", Main.lblLines1.Text)
