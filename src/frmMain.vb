@@ -42,7 +42,7 @@ Public Class frmMain
                   End Sub)
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' LoadFile, Process and Save run on background threads and change controls only through
         ' Invoke, so the cross-thread check is switched on for the whole form.
         Control.CheckForIllegalCrossThreadCalls = True
