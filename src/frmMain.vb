@@ -70,22 +70,20 @@ Public Class frmMain
                       prog.Maximum = lstBefore.Items.Count
                       prog.Value = 0
                   End Sub)
-        Dim NeedCopy As Boolean = False
+        Dim Repeated As Boolean = False
         For BeforeCount As Integer = 0 To lstBefore.Items.Count - 1
-            NeedCopy = False
+            Repeated = False
             For AfterCount As Integer = 0 To lstAfter.Items.Count - 1
                 If lstAfter.Items(AfterCount) = lstBefore.Items(BeforeCount) Then
-                    ' NeedCopy is True when the line is already in lstAfter, so only the first
-                    ' copy of each line is kept.
-                    NeedCopy = True
+                    ' The line is already in lstAfter, so only the first copy of each line is kept.
+                    Repeated = True
                     Exit For
                 End If
             Next
-            If NeedCopy = False Then
+            If Repeated = False Then
                 ' lstAfter is Sorted, so lines end up in sort order rather than file order, and
                 ' Save writes them that way.
                 Me.Invoke(Sub() lstAfter.Items.Add(lstBefore.Items(BeforeCount)))
-                NeedCopy = False
             End If
             Me.Invoke(Sub()
                           prog.Value += 1
