@@ -1,5 +1,5 @@
 ''' <summary>
-''' One test a job of the main window, on a frmMain that is shown as the program shows it. The file
+''' Tests of the main window's jobs, on a frmMain that is shown as the program shows it. The file
 ''' dialogs are modal, so the tests hand the file name on as the button handlers do.
 ''' </summary>
 Public Class frmMainTests
